@@ -7,7 +7,7 @@ Imports System.Drawing.Printing
 Partial Public Class POUpdtVPAY
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmdDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDel.Click
         Dim mvar As VariantType
         TabControl1.SelectedTab = TabPage1
         Dim Today As String

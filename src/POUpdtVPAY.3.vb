@@ -3,14 +3,14 @@ Imports MySql.Data.MySqlClient
 Partial Public Class POUpdtVPAY
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmdrev_Click(sender As Object, e As EventArgs)
+    Private Sub cmdrev_Click(sender As Object, e As EventArgs) Handles cmdRev.Click
         ' Nothing sets both to zero, which puts the form back in browsing mode before reloading.
         CurRec = Nothing
         AddMode = Nothing
         Call InitReco()
     End Sub
 
-    Private Sub cmdFind_Click(sender As Object, e As EventArgs)
+    Private Sub cmdFind_Click(sender As Object, e As EventArgs) Handles cmdFind.Click
         TabControl1.SelectedTab = TabPage1
         Dim M_Select As String = ""
         M_Select = HelpModule.HelpShow("vochno", Me.Name, vochtype.Text, "vochno", "")
@@ -22,7 +22,7 @@ Partial Public Class POUpdtVPAY
         End If
     End Sub
 
-    Private Sub cmdPrev_Click(sender As Object, e As EventArgs)
+    Private Sub cmdPrev_Click(sender As Object, e As EventArgs) Handles cmdPrev.Click
         TabControl1.SelectedTab = TabPage1
         Dim M_Select As String = ""
         ' max(vochno) below the current number compares as strings, so "10" sorts before "9"; a
@@ -41,7 +41,7 @@ Partial Public Class POUpdtVPAY
         End If
     End Sub
 
-    Private Sub cmdNext_Click(sender As Object, e As EventArgs)
+    Private Sub cmdNext_Click(sender As Object, e As EventArgs) Handles cmdNext.Click
         TabControl1.SelectedTab = TabPage1
         Dim M_Select As String = ""
         MQuery = "select min(vochno) as vochno From glmast" & sYearTag & " Where vochtype='" & MySqlHelper.EscapeString(vochtype.Text) & "' and vochno>'" & MySqlHelper.EscapeString(vochno.Text) & "' and brancode=" & Val(brancode.Text) & " "
@@ -57,13 +57,13 @@ Partial Public Class POUpdtVPAY
         End If
     End Sub
 
-    Private Sub h_corrcode_Click(sender As Object, e As EventArgs)
+    Private Sub h_corrcode_Click(sender As Object, e As EventArgs) Handles h_corrcode.Click
         If AddMode < 1 Then Exit Sub
         corrcode.Text = HelpModule.HelpShow("bankcode", Me.Name, corrcode.Text, "acctcode", "")
         corrcode.Focus()
     End Sub
 
-    Private Sub corrcode_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub corrcode_KeyDown(sender As Object, e As KeyEventArgs) Handles corrcode.KeyDown
         If AddMode < 1 Then Exit Sub
         If e.KeyCode = Keys.F2 Then
             corrcode.Text = HelpModule.HelpShow("bankcode", Me.Name, corrcode.Text, "acctcode", "")
@@ -71,7 +71,7 @@ Partial Public Class POUpdtVPAY
         End If
     End Sub
 
-    Private Sub corrcode_LostFocus(sender As Object, e As EventArgs)
+    Private Sub corrcode_LostFocus(sender As Object, e As EventArgs) Handles corrcode.LostFocus
         If AddMode < 1 Then Exit Sub
         ' The description is cleared first so a failed or blank code never keeps the previous
         ' account's name.
@@ -92,13 +92,13 @@ Partial Public Class POUpdtVPAY
         corrdesc.Text = RegRs.Rows(0).Item("acctdesc")
     End Sub
 
-    Private Sub h_acctcode_Click(sender As Object, e As EventArgs)
+    Private Sub h_acctcode_Click(sender As Object, e As EventArgs) Handles h_vendcode.Click
         If AddMode < 1 Then Exit Sub
         vendcode.Text = HelpModule.HelpShow("vendcode", Me.Name, vendcode.Text, "acctcode", "")
         vendcode.Focus()
     End Sub
 
-    Private Sub acctcode_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub acctcode_KeyDown(sender As Object, e As KeyEventArgs) Handles vendcode.KeyDown
         If AddMode < 1 Then Exit Sub
         If e.KeyCode = Keys.F2 Then
             vendcode.Text = HelpModule.HelpShow("vendcode", Me.Name, vendcode.Text, "acctcode", "")
@@ -106,7 +106,7 @@ Partial Public Class POUpdtVPAY
         End If
     End Sub
 
-    Private Sub acctcode_LostFocus(sender As Object, e As EventArgs)
+    Private Sub acctcode_LostFocus(sender As Object, e As EventArgs) Handles vendcode.LostFocus
         If AddMode < 1 Then Exit Sub
         vendname.Text = ""
         If Len(Trim(vendcode.Text)) = 0 Then Exit Sub
@@ -123,19 +123,19 @@ Partial Public Class POUpdtVPAY
         ' A NULL description shows as blank rather than raising an error.
         vendname.Text = IIf(IsDBNull(RegRs.Rows(0).Item("acctdesc")), "", RegRs.Rows(0).Item("acctdesc"))
     End Sub
-    Private Sub cmdext_Click(sender As Object, e As EventArgs)
+    Private Sub cmdext_Click(sender As Object, e As EventArgs) Handles cmdExt.Click
         Me.Close()
     End Sub
 
-    Private Sub ExitToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub ExitToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem2.Click
         Me.Close()
     End Sub
 
-    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub cmdSwBranch_Click(sender As Object, e As EventArgs)
+    Private Sub cmdSwBranch_Click(sender As Object, e As EventArgs) Handles cmdSwBranch.Click
         ' Branch cannot change while a voucher is being edited, so an entry in progress is never
         ' reloaded under another branch.
         If AddMode > 0 Then Exit Sub
@@ -147,11 +147,11 @@ Partial Public Class POUpdtVPAY
         End If
     End Sub
 
-    Private Sub corrcode_TextChanged(sender As Object, e As EventArgs)
+    Private Sub corrcode_TextChanged(sender As Object, e As EventArgs) Handles corrcode.TextChanged
 
     End Sub
 
-    Private Sub Amount_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Amount_TextChanged(sender As Object, e As EventArgs) Handles cheqamnt.TextChanged
         ' Edits while browsing do not recompute, so loaded totals stay as read.
         If AddMode < 1 Then Exit Sub
         Call RefrTotal()
@@ -203,7 +203,7 @@ Partial Public Class POUpdtVPAY
         On Error GoTo 0
     End Sub
 
-    Private Sub DistAmount_Click(sender As Object, e As EventArgs)
+    Private Sub DistAmount_Click(sender As Object, e As EventArgs) Handles DistAmount.Click
         If AddMode < 1 Then Exit Sub
         Call RefrTotal()
         ' The cheque amount is read before the rows are cleared and is the amount the spread
@@ -240,7 +240,7 @@ Partial Public Class POUpdtVPAY
             ActGross = Val(DataGridView1.Rows(I).Cells("valueafterwhtax").Value)
             DataGridView1.Rows(I).Cells("paidamnt").Value = 0
             If ActGross >= TAmount Then
-                DataGridView1.Rows(I).Cells("paidamnt").Value = ActGross
+                DataGridView1.Rows(I).Cells("paidamnt").Value = TAmount
                 TAmount = 0
             Else
                 DataGridView1.Rows(I).Cells("paidamnt").Value = ActGross
@@ -259,12 +259,12 @@ Partial Public Class POUpdtVPAY
         Call RefrTotal()
     End Sub
 
-    Private Sub advamnt_TextChanged(sender As Object, e As EventArgs)
+    Private Sub advamnt_TextChanged(sender As Object, e As EventArgs) Handles advamnt.TextChanged
         If AddMode < 1 Then Exit Sub
         Call RefrTotal()
     End Sub
 
-    Private Sub chkAdvance_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkAdvance_CheckedChanged(sender As Object, e As EventArgs) Handles chkAdvance.CheckedChanged
         If AddMode < 1 Then Exit Sub
         advamnt.BackColor = IIf(advamnt.ReadOnly = True, Color.WhiteSmoke, Color.White)
 

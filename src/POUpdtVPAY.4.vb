@@ -46,16 +46,16 @@ Partial Public Class POUpdtVPAY
 Sikip:
         Next
     End Sub
-    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
     End Sub
     ''' <summary>
     ''' Because this handler exists, the grid shows no default error dialog when a typed value
     ''' cannot be converted.
     ''' </summary>
-    Private Sub DataGridView1_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub DataGridView1_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError
         e.Cancel = True
     End Sub
-    Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Dim mcurrentrate As Double = 0.0
         Dim mdiscpct As Double = 0.0
         Dim mdiscamnt As Double = 0.0
@@ -107,11 +107,11 @@ EndProcessData:
     ''' Totals are recalculated after a row is removed so the footer never includes a deleted
     ''' invoice.
     ''' </summary>
-    Private Sub DataGridView1_UserDeletedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs)
+    Private Sub DataGridView1_UserDeletedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles DataGridView1.UserDeletedRow
         RefrTotal()
     End Sub
 
-    Private Sub cmdPrnt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdPrnt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrnt.Click
         RefrPrnt(2)
     End Sub
 
@@ -164,7 +164,7 @@ EndProcessData:
 
     End Sub
 
-    Private Sub ShowOutsInvc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowOutsInvc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowOutsInvc.Click
         If AddMode < 1 Then Exit Sub
         DataGridView1.Rows.Clear()
         SetupGridView()
@@ -238,7 +238,7 @@ Sikip:
         RefrTotal()
     End Sub
 
-    Private Sub Panel4_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Panel4_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel4.Paint
 
     End Sub
 
@@ -250,7 +250,7 @@ Sikip:
         RefrTotal()
     End Sub
 
-    Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
 
     End Sub
     Private Function ConvertToHtml() As String

@@ -44,4 +44,31 @@ Partial Public Class POUpdtVPAY
         DataGridView1.ReadOnly = True
         RefrTotal()
     End Sub
+
+    Private Sub cmdNew_Click(sender As Object, e As EventArgs) Handles cmdNew.Click
+        TabControl1.SelectedTab = TabPage1
+        AddMode = 1
+        misErrors = VariantType.Empty
+        ' The number stays blank until the voucher is saved.
+        vochno.Text = ""
+        vochdate.Value = Today
+        cheqdate.Value = Today
+        For Each box As TextBox In {vendcode, vendname, corrcode, corrdesc, cheqno, cheqdrwn, cheqamnt, advamnt}
+            box.Text = ""
+        Next
+        chkAdvance.Checked = False
+        isCancel.Visible = False
+        DataGridView1.Rows.Clear()
+        SetupGridView()
+        DataGridView1.ReadOnly = False
+        RefrTotal()
+        vendcode.Focus()
+    End Sub
+
+    Private Sub cmdEdt_Click(sender As Object, e As EventArgs) Handles cmdEdt.Click
+        ' Only a loaded voucher that is not cancelled can be edited.
+        If Len(Trim(vochno.Text)) = 0 Or isCancel.Visible Then Exit Sub
+        AddMode = 2
+        DataGridView1.ReadOnly = False
+    End Sub
 End Class

@@ -19,22 +19,22 @@ Public MustInherit Class ScreenTestBase
         Sql("delete from adposting; delete from adbranches; delete from glaccts; delete from glmast; delete from gltran; delete from gltranlink;
             insert into adposting values ('20261205');
             insert into adbranches values (1,'Head Office','1 Main Road','Lahore','042-111','TX-1'),(2,'North','','Multan','',null),(3,'South','','Karachi','',null);
-            insert into glaccts values (1,'V001','Alpha Traders','VENDOR'),(1,'V002','Beta Supplies','VENDOR'),(1,'B001','Bank Current','BANK'),(1,'C001','Cash in Hand','CASH'),(2,'V001','Alpha North','VENDOR'),(2,'B001','Bank North','BANK');
+            insert into glaccts values (1,'V001','Alpha Traders','VENDOR'),(1,'V002','Beta Supplies','VENDOR'),(1,'B001','Bank Current','BANK'),(1,'C001','Cash in Hand','CASH'),(2,'V009','Gamma North','VENDOR'),(2,'B001','Bank North','BANK');
             insert into gltranlink (brancode,vochtype,vochno,refno,dracctcode,cracctcode,dramount,cramount) values
-              (1,'PI','000001','INV1','','V001',0,6000),(1,'PI','000002','INV2','','V001',0,5000),(1,'PI','000003','INV3','','V002',0,10000),(2,'PI','000001','INV9','','V001',0,7000);
+              (1,'PI','000001','INV1','','V001',0,6000),(1,'PI','000002','INV2','','V001',0,5000),(1,'PI','000003','INV3','','V002',0,10000),(2,'PI','000001','INV9','','V009',0,7000);
             insert into glmast (brancode,vochtype,vochno,vochdate,vendcode,corrcode,cheqno,cheqdate,cheqdrwn,cheqamnt,advamnt,iscancel) values
               (1,'PV','000001','2026-12-01','V001','B001','CH-1','2026-12-01','HBL',2000,0,0),
               (1,'PV','000002','2026-12-10','V002','C001','CH-2','2026-12-10','MCB',9500,300,0),
-              (2,'PV','000001','2026-12-02','V001','B001','CH-7','2026-12-02','UBL',1000,0,0),
-              (2,'PV','000002','2026-12-03','V001','B001','CH-8','2026-12-03','UBL',500,0,1);
+              (2,'PV','000001','2026-12-02','V009','B001','CH-7','2026-12-02','UBL',1000,0,0),
+              (2,'PV','000002','2026-12-03','V009','B001','CH-8','2026-12-03','UBL',500,0,1);
             insert into gltran (brancode,vochtype,vochno,vochdate,tranno,trantype,acctcode,invno,refno,invamnt,discamnt,valueafterdisc,whtaxpct,whtaxamnt,valueafterwhtax,paidamnt,invbal,amount,drcrtype,drcrsign,dramount,cramount,iscancel) values
               (1,'PV','000001','2026-12-01',1,'INVOICEPAYMENT','V001','INV1','INV1',6000,0,6000,0,0,6000,2000,4000,2000,'DR',1,2000,0,0),
               (1,'PV','000001','2026-12-01',2,'CONTRA','B001','','000001',0,0,0,0,0,0,0,0,2000,'CR',-1,0,2000,0),
               (1,'PV','000002','2026-12-10',1,'INVOICEPAYMENT','V002','INV3','INV3',10000,200,9800,4.5,450,9350,9000,350,9650,'DR',1,9650,0,0),
               (1,'PV','000002','2026-12-10',2,'ADVANCE','V002','','000002',0,0,0,0,0,0,0,0,300,'DR',1,300,0,0),
               (1,'PV','000002','2026-12-10',3,'CONTRA','C001','','000002',0,0,0,0,0,0,0,0,9500,'CR',-1,0,9500,0),
-              (2,'PV','000001','2026-12-02',1,'INVOICEPAYMENT','V001','INV9','INV9',7000,0,7000,0,0,7000,1000,6000,1000,'DR',1,1000,0,0),
-              (2,'PV','000002','2026-12-03',1,'INVOICEPAYMENT','V001','INV9','INV9',7000,0,7000,0,0,7000,500,6500,500,'DR',1,500,0,1);")
+              (2,'PV','000001','2026-12-02',1,'INVOICEPAYMENT','V009','INV9','INV9',7000,0,7000,0,0,7000,1000,6000,1000,'DR',1,1000,0,0),
+              (2,'PV','000002','2026-12-03',1,'INVOICEPAYMENT','V009','INV9','INV9',7000,0,7000,0,0,7000,500,6500,500,'DR',1,500,0,1);")
     End Sub
 
     Protected Shared Sub Sql(ByVal text As String, ByVal ParamArray values() As Object)
@@ -54,8 +54,8 @@ Public MustInherit Class ScreenTestBase
     End Sub
 
     ''' <summary>
-    ''' Answers the next dialogs in turn: each action gets the dialog once it is open. The text
-    ''' of each message box is kept in Messages.
+    ''' Answers the next dialogs in turn: each action gets the dialog once it is open. Messages
+    ''' keeps the text of each message box and the title of each other dialog.
     ''' </summary>
     Protected Sub Answer(ByVal ParamArray actions() As Action(Of Form))
         Dim queue As New Queue(Of Action(Of Form))(actions)
@@ -66,7 +66,7 @@ Public MustInherit Class ScreenTestBase
                                If dlg Is Nothing Then Exit Sub
                                last = dlg
                                Dim field As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                               If field IsNot Nothing Then Messages.Add(field.GetValue(dlg))
+                               Messages.Add(If(field Is Nothing, dlg.Text, field.GetValue(dlg)))
                                Dim act As Action(Of Form) = queue.Dequeue()
                                If queue.Count = 0 Then t.Stop()
                                act(dlg)
@@ -95,6 +95,21 @@ Public MustInherit Class ScreenTestBase
     Protected Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
     End Sub
+
+    '''<summary>Types text into a grid cell and leaves it, as the user does.</summary>
+    Protected Sub EditCell(ByVal row As Integer, ByVal column As String, ByVal text As String)
+        With Screen.DataGridView1
+            .CurrentCell = .Rows(row).Cells(column)
+            .BeginEdit(True)
+            .EditingControl.Text = text
+            .EndEdit()
+        End With
+    End Sub
+
+    '''<summary>The grid's values in one column, numbers without trailing zeros.</summary>
+    Protected Function Column(ByVal name As String) As String()
+        Return Screen.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) If(IsNumeric(r.Cells(name).Value), Val(r.Cells(name).Value).ToString(), CStr(r.Cells(name).Value))).ToArray()
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each t As Timer In timers
