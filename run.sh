@@ -29,7 +29,7 @@ done
 export MONO_IOMAP=all
 case "$1" in
   test)
-    xvfb-run -a -s "-screen 0 1600x1000x24" dotnet test tests/POUPDTVPAY.Tests ;;
+    timeout 1200 xvfb-run -a -s "-screen 0 1600x1000x24" dotnet test tests/POUPDTVPAY.Tests ;;
   start)
     dotnet build src -o build
     mono build/POUPDTVPAY.exe ;;

@@ -84,7 +84,7 @@ Partial Public Class POUpdtVPAY
         ' An unknown code keeps focus on the field until a valid one is entered.
         If RegRs.Rows.Count < 1 Then
             MsgBox("Invalid Code, Please re-enter correct one!")
-            corrcode.Focus()
+            corrcode.Select()
             Exit Sub
         End If
         ' A NULL description leaves the field blank after a valid code.
@@ -116,7 +116,7 @@ Partial Public Class POUpdtVPAY
         If RegRs.Rows.Count < 1 Then
             If Len(Trim(vendcode.Text)) <> 0 And AddMode >= 1 Then
                 MsgBox("Invalid Code, Please re-enter correct one!")
-                vendcode.Focus()
+                vendcode.Select()
             End If
             Exit Sub
         End If

@@ -12,6 +12,7 @@ Public MustInherit Class ScreenTestBase
 
     Protected Screen As POUpdtVPAY
     Protected Messages As New List(Of String)
+    Private ReadOnly Unanswered As New List(Of String)
     Private ReadOnly timers As New List(Of Timer)
 
     Protected Sub New()
@@ -49,6 +50,19 @@ Public MustInherit Class ScreenTestBase
     Protected Sub Start(Optional ByVal branch As String = "1")
         MainModule.sBranCode = branch
         Screen = New POUpdtVPAY
+        ' A dialog that no test answers is closed after a few seconds and fails the test.
+        Dim seen As New Dictionary(Of Form, Integer)
+        Dim watchdog As New Timer With {.Interval = 500}
+        AddHandler watchdog.Tick, Sub()
+                                      For Each dlg As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal).ToList()
+                                          seen(dlg) = If(seen.ContainsKey(dlg), seen(dlg), 0) + 1
+                                          If seen(dlg) < 6 Then Continue For
+                                          Unanswered.Add(dlg.Text & " " & CStr(dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(dlg)))
+                                          dlg.Close()
+                                      Next
+                                  End Sub
+        timers.Add(watchdog)
+        watchdog.Start()
         Screen.Show()
         Application.DoEvents()
     End Sub
@@ -116,5 +130,6 @@ Public MustInherit Class ScreenTestBase
             t.Stop()
         Next
         If Screen IsNot Nothing Then Screen.Dispose()
+        Assert.Empty(Unanswered)
     End Sub
 End Class
