@@ -363,7 +363,7 @@ Sikip:
         strHTML.Append("<tr align='left' valign='top'>")
         strHTML.Append("<td width='90px' align='left' valign='top' style='font-weight:bold;'>" & "Vendor Code:" & "</td>")
         strHTML.Append("<td width='400px' align='left' valign='top'>")
-        strHTML.Append(corrcode.Text)
+        strHTML.Append(vendcode.Text)
 
         strHTML.Append("</td>")
         strHTML.Append("<td width='90px' align='left' valign='top' style='font-weight:bold;'>" & "" & "</td>")
@@ -376,10 +376,10 @@ Sikip:
         strHTML.Append("<td width='90px' align='left' valign='top' style='font-weight:bold;'>" & "Name:" & "</td>")
         strHTML.Append("<td width='400px' align='left' valign='top'>")
         ' A non-breaking space keeps the empty cell from collapsing.
-        If Len(Trim(corrdesc.Text)) <= 0 Then
+        If Len(Trim(vendname.Text)) <= 0 Then
             strHTML.Append("&nbsp;")
         Else
-            strHTML.Append(corrdesc.Text)
+            strHTML.Append(vendname.Text)
         End If
         strHTML.Append("</td>")
         strHTML.Append("<td width='90px' align='left' valign='top' style='font-weight:bold;'>" & "" & "</td>")

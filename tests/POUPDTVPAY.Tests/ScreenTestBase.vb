@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports POUPDTVPAY
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -21,7 +18,7 @@ Public MustInherit Class ScreenTestBase
             insert into adposting values ('20261205');
             insert into adbranches values (1,'Head Office','1 Main Road','Lahore','042-111','TX-1'),(2,'North','','Multan','',null),(3,'South','','Karachi','',null);
             insert into glaccts values (1,'V001','Alpha Traders','VENDOR'),(1,'V002','Beta Supplies','VENDOR'),(1,'B001','Bank Current','BANK'),(1,'C001','Cash in Hand','CASH'),(2,'V009','Gamma North','VENDOR'),(2,'B001','Bank North','BANK');
-            insert into gltranlink (brancode,vochtype,vochno,refno,dracctcode,cracctcode,dramount,cramount) values
+            insert into gltranlink (brancode,vochtype,vochno,refno,dracctcode,cracctcode,dramount,cramount) values (1,'PV','000002','000002','V002','C001',300,300),
               (1,'PI','000001','INV1','','V001',0,6000),(1,'PI','000002','INV2','','V001',0,5000),(1,'PI','000003','INV3','','V002',0,10000),(2,'PI','000001','INV9','','V009',0,7000);
             insert into glmast (brancode,vochtype,vochno,vochdate,vendcode,corrcode,cheqno,cheqdate,cheqdrwn,cheqamnt,advamnt,iscancel) values
               (1,'PV','000001','2026-12-01','V001','B001','CH-1','2026-12-01','HBL',2000,0,0),
@@ -91,7 +88,11 @@ Public MustInherit Class ScreenTestBase
 
     ''' <summary>Presses the dialog's button of that caption.</summary>
     Protected Shared Function Press(ByVal caption As String) As Action(Of Form)
-        Return Sub(dlg) dlg.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = caption).PerformClick()
+        Return Sub(dlg) AllControls(dlg).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = caption).PerformClick()
+    End Function
+
+    Protected Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
     ''' <summary>Double-clicks the help list's row whose first column is value; Nothing closes it.</summary>
