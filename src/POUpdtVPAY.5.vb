@@ -4,7 +4,7 @@ Partial Public Class POUpdtVPAY
     Private Sub POUpdtVPAY_Load(sender As Object, e As EventArgs) Handles Me.Load
         vochtype.Text = "PV"
         brancode.Text = sBranCode
-        SetupGridView()
+        ' InitReco builds the grid through PopDataGridView.
         Call InitReco()
     End Sub
 
