@@ -229,13 +229,14 @@ Partial Public Class POUpdtVPAY
             InoWhtaxPct = Val(DataGridView1.Rows(I).Cells("whtaxpct").Value)
             TaxAmnt = Val(DataGridView1.Rows(I).Cells("whtaxamnt").Value)
             If InoWhtaxPct <> 0 Then
-                ' Tax is taken on the invoice balance, not on the value after discount, and
-                ' rounded to whole units with Math.Round's default to-even rule. Example: 10,000
-                ' at 4.5% gives 450, so valueafterwhtax is 9,550; an exact 12.5 would round to 12.
-                TaxAmnt = Math.Round(Val(DataGridView1.Rows(I).Cells("invamnt").Value) * Calc_Divide(InoWhtaxPct, 100), 0)
+                ' Tax is taken on the value after discount, as in CellEndEdit, and rounded to
+                ' whole units with Math.Round's default to-even rule. Example: 10,000 with no
+                ' discount at 4.5% gives 450, so valueafterwhtax is 9,550; an exact 12.5 would
+                ' round to 12.
+                TaxAmnt = Math.Round(Val(DataGridView1.Rows(I).Cells("valueafterdisc").Value) * Calc_Divide(InoWhtaxPct, 100), 0)
                 DataGridView1.Rows(I).Cells("whtaxamnt").Value = TaxAmnt
             End If
-            DataGridView1.Rows(I).Cells("valueafterwhtax").Value = Val(DataGridView1.Rows(I).Cells("invamnt").Value) - Val(DataGridView1.Rows(I).Cells("whtaxamnt").Value)
+            DataGridView1.Rows(I).Cells("valueafterwhtax").Value = Val(DataGridView1.Rows(I).Cells("valueafterdisc").Value) - Val(DataGridView1.Rows(I).Cells("whtaxamnt").Value)
 
             ActGross = Val(DataGridView1.Rows(I).Cells("valueafterwhtax").Value)
             DataGridView1.Rows(I).Cells("paidamnt").Value = 0

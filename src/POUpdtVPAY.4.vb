@@ -217,14 +217,14 @@ EndProcessData:
             minvamnt = minvamnt * -1
             mtranno += 1
             ' Outstanding rows start unselected with no discount, tax or payment, so value after
-            ' tax and balance both equal the amount due. The second cell is only a running serial
-            ' here, not a stored tranno.
+            ' discount, value after tax and balance all equal the amount due. The second cell is
+            ' only a running serial here, not a stored tranno.
             Dim row() As String = {0, _
                                    i + 1, _
                                    IIf(IsDBNull(dt.Rows(i).Item("invno")), " ", dt.Rows(i).Item("invno")), _
                                    minvamnt, _
                                    0, _
-                                   0, _
+                                   minvamnt, _
                                    0, _
                                    0, _
                                    minvamnt, _

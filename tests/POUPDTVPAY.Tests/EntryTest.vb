@@ -58,6 +58,7 @@ Public Class EntryTest
         Screen.ShowOutsInvc.PerformClick()
         Assert.Equal({"INV1", "INV2"}, Column("invno"))
         Assert.Equal({"4000", "5000"}, Column("invbal"))
+        Assert.Equal({"4000", "5000"}, Column("valueafterdisc"))
         Assert.Equal("9000", Screen.invamnt.Text)
         Screen.cmdRev.PerformClick()
         Screen.cmdPrev.PerformClick()
@@ -91,6 +92,11 @@ Public Class EntryTest
         Assert.Equal({"450"}, Column("whtaxamnt"))
         Assert.Equal({"9550"}, Column("paidamnt"))
         Assert.Equal("10450", Screen.diffcheqcoll.Text)
+        ' A discount lowers the amount that is taxed and paid.
+        EditCell(0, "discamnt", "200")
+        Screen.DistAmount.PerformClick()
+        Assert.Equal({"441", "9359", "0"}, {Column("whtaxamnt")(0), Column("paidamnt")(0), Column("invbal")(0)})
+        Assert.Equal("0", Screen.invbal.Text)
     End Sub
 
     <Fact>

@@ -63,6 +63,15 @@ Public Class SaveTest
     <Fact>
     Public Sub DeleteCancelsTheVoucherWhichNoLongerCountsInBalances()
         Start()
+        ' A cancel that fails leaves the voucher and its ledger links as they were.
+        MainModule.sYearTag = "2027"
+        Answer(Press("Yes"), Press("OK"))
+        Screen.cmdDel.PerformClick()
+        Assert.StartsWith("Deletion Failed", Messages.Last())
+        Assert.Equal("0 1", Item("select concat(max(m.iscancel),' ',count(l.vochno)) from glmast m join gltranlink l using (brancode,vochtype,vochno) where m.brancode=1 and m.vochno='000002'"))
+        MainModule.sYearTag = ""
+        Messages.Clear()
+        Screen.cmdRev.PerformClick()
         Answer(Press("Yes"), Press("OK"))
         Screen.cmdDel.PerformClick()
         Assert.Equal({"Are You Sure, Cancel this document ?", "Document Deletion/Cancelled Seccessfully!"}, Messages)
