@@ -61,8 +61,6 @@ Partial Public Class POUpdtVPAY
                     MQuery = MQuery & "Where vochtype='" & MySqlHelper.EscapeString(vochtype.Text) & "' and vochno='" & MySqlHelper.EscapeString(vochno.Text) & "' and brancode=" & Val(brancode.Text) & " "
                     mErrMessage = exec_sql(dsnCompType, dsnCompStr, MQuery)
                 End If
-                ' The ledger links are removed only once both updates have succeeded.
-                If Len(Trim(mErrMessage)) <= 0 Then Call RemoveGLLink(brancode.Text, vochtype.Text, vochno.Text)
 
                 If Len(Trim(mErrMessage)) > 0 Then
                     misErrors = misErrors + 1
@@ -70,6 +68,8 @@ Partial Public Class POUpdtVPAY
                     MsgBox("Deletion Failed ...... " + Trim(mErrMessage))
                     Exit Sub
                 Else
+                    ' The ledger links are removed only once both updates have succeeded.
+                    Call RemoveGLLink(brancode.Text, vochtype.Text, vochno.Text)
                     MsgBox("Document Deletion/Cancelled Seccessfully!")
                     vochno.Text = ""
                     AddMode = VariantType.Empty
