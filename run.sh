@@ -29,7 +29,11 @@ done
 export MONO_IOMAP=all
 case "$1" in
   test)
-    timeout 1200 xvfb-run -a -s "-screen 0 1600x1000x24" dotnet test tests/POUPDTVPAY.Tests ;;
+    # A test that hangs has its threads' stacks printed after 4 minutes and is named and stopped after 5.
+    ( sleep 240; pkill -QUIT -f testhost.net48 ) >/dev/null 2>&1 & WATCH=$!
+    timeout 1200 xvfb-run -a -s "-screen 0 1600x1000x24" dotnet test tests/POUPDTVPAY.Tests --logger "console;verbosity=normal" \
+      --blame-hang-timeout 5m --blame-hang-dump-type none
+    kill $WATCH 2>/dev/null || true ;;
   start)
     dotnet build src -o build
     mono build/POUPDTVPAY.exe ;;

@@ -127,10 +127,11 @@ Public MustInherit Class ScreenTestBase
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The screen goes first, so a dialog that its closing raises is still closed and counted.
+        If Screen IsNot Nothing Then Screen.Dispose()
         For Each t As Timer In timers
             t.Stop()
         Next
-        If Screen IsNot Nothing Then Screen.Dispose()
         Assert.Empty(Unanswered)
     End Sub
 End Class
