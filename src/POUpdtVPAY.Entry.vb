@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 Partial Public Class POUpdtVPAY
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmdrev_Click(sender As Object, e As EventArgs) Handles cmdRev.Click
+    Private Sub cmdRev_Click(sender As Object, e As EventArgs) Handles cmdRev.Click
         ' Nothing sets both to zero, which puts the form back in browsing mode before reloading.
         CurRec = Nothing
         AddMode = Nothing
@@ -92,13 +92,13 @@ Partial Public Class POUpdtVPAY
         corrdesc.Text = RegRs.Rows(0).Item("acctdesc")
     End Sub
 
-    Private Sub h_acctcode_Click(sender As Object, e As EventArgs) Handles h_vendcode.Click
+    Private Sub h_vendcode_Click(sender As Object, e As EventArgs) Handles h_vendcode.Click
         If AddMode < 1 Then Exit Sub
         vendcode.Text = HelpModule.HelpShow("vendcode", Me.Name, vendcode.Text, "acctcode", "")
         vendcode.Focus()
     End Sub
 
-    Private Sub acctcode_KeyDown(sender As Object, e As KeyEventArgs) Handles vendcode.KeyDown
+    Private Sub vendcode_KeyDown(sender As Object, e As KeyEventArgs) Handles vendcode.KeyDown
         If AddMode < 1 Then Exit Sub
         If e.KeyCode = Keys.F2 Then
             vendcode.Text = HelpModule.HelpShow("vendcode", Me.Name, vendcode.Text, "acctcode", "")
@@ -106,7 +106,7 @@ Partial Public Class POUpdtVPAY
         End If
     End Sub
 
-    Private Sub acctcode_LostFocus(sender As Object, e As EventArgs) Handles vendcode.LostFocus
+    Private Sub vendcode_LostFocus(sender As Object, e As EventArgs) Handles vendcode.LostFocus
         If AddMode < 1 Then Exit Sub
         vendname.Text = ""
         If Len(Trim(vendcode.Text)) = 0 Then Exit Sub
@@ -123,7 +123,7 @@ Partial Public Class POUpdtVPAY
         ' A NULL description shows as blank rather than raising an error.
         vendname.Text = IIf(IsDBNull(RegRs.Rows(0).Item("acctdesc")), "", RegRs.Rows(0).Item("acctdesc"))
     End Sub
-    Private Sub cmdext_Click(sender As Object, e As EventArgs) Handles cmdExt.Click
+    Private Sub cmdExt_Click(sender As Object, e As EventArgs) Handles cmdExt.Click
         Me.Close()
     End Sub
 
@@ -151,7 +151,7 @@ Partial Public Class POUpdtVPAY
 
     End Sub
 
-    Private Sub Amount_TextChanged(sender As Object, e As EventArgs) Handles cheqamnt.TextChanged
+    Private Sub cheqamnt_TextChanged(sender As Object, e As EventArgs) Handles cheqamnt.TextChanged
         ' Edits while browsing do not recompute, so loaded totals stay as read.
         If AddMode < 1 Then Exit Sub
         Call RefrTotal()

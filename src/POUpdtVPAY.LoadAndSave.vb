@@ -140,7 +140,7 @@ Partial Public Class POUpdtVPAY
     ''' Export to Excel: the grid's visible columns, a header row and a row per invoice line, as a
     ''' CSV file.
     ''' </summary>
-    Private Sub CompanyProfileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CompanyProfileToolStripMenuItem.Click
+    Private Sub ExportToExcelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportToExcelToolStripMenuItem.Click
         Using dlg As New SaveFileDialog With {.Filter = "CSV for Excel (*.csv)|*.csv", .FileName = vochtype.Text & "-" & vochno.Text & ".csv"}
             If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
             Dim cols = DataGridView1.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()

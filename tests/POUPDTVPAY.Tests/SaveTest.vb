@@ -131,12 +131,12 @@ Public Class SaveTest
                    AllControls(dlg).OfType(Of ComboBox)().First(Function(c) c.Text = "PV-000002.csv").Text = path
                    Press("Save")(dlg)
                End Sub)
-        Screen.CompanyProfileToolStripMenuItem.PerformClick()
+        Screen.ExportToExcelToolStripMenuItem.PerformClick()
         Assert.Equal({"""#."",""InvoiceNo."",""Invoice Balance"",""Discount"",""Value AfterDisc"",""WH_Tax%"",""WH_Tax_Amount"",""Bal-After-Tax"",""Payments"",""Net Balance""",
                       """1"",""INV3"",""10000.00"",""200.00"",""9800.00"",""4.500"",""450.00"",""9350.00"",""9000.00"",""350.00"""}, File.ReadAllLines(path))
         File.Delete(path)
         Answer(Press("Cancel"))
-        Screen.CompanyProfileToolStripMenuItem.PerformClick()
+        Screen.ExportToExcelToolStripMenuItem.PerformClick()
         Assert.False(File.Exists(path))
     End Sub
 End Class
