@@ -8,10 +8,9 @@ Partial Public Class POUpdtVPAY
     Inherits System.Windows.Forms.Form
 
     Private Sub cmdDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDel.Click
-        Dim mvar As VariantType
         TabControl1.SelectedTab = TabPage1
-        Dim Today As String
-        Today = Format(vochdate.Value, "yyyyMMdd")
+        Dim mvochdate As String
+        mvochdate = Format(vochdate.Value, "yyyyMMdd")
 
         Dim l_posted As String = ""
         l_posted = getitem(dsnCompType, dsnCompStr, "select max(postdate) as postdate from adposting ")
@@ -21,8 +20,8 @@ Partial Public Class POUpdtVPAY
         Else
             ' Both sides are compared as text. Because of "<=", a voucher dated exactly on the
             ' last posted date is also refused.
-            If Today <= Trim(l_posted) Then
-                mvar = MsgBox("Cannot enter transactions in Posted Period", MsgBoxStyle.OkOnly, "WARNING")
+            If mvochdate <= Trim(l_posted) Then
+                MsgBox("Cannot enter transactions in Posted Period", MsgBoxStyle.OkOnly, "WARNING")
                 misErrors = misErrors + 1
             End If
         End If
@@ -30,7 +29,7 @@ Partial Public Class POUpdtVPAY
             Exit Sub
         End If
 
-        If AddMode = VariantType.Empty Then
+        If AddMode = 0 Then
             If misErrors > 0 Then
                 Exit Sub
             End If
@@ -41,7 +40,7 @@ Partial Public Class POUpdtVPAY
 
                 ' The error count is reset here, so an error from the line update below is what
                 ' decides the outcome.
-                misErrors = VariantType.Empty
+                misErrors = 0
                 mErrMessage = ""
                 MQuery = "Update gltran" + sYearTag + " set "
                 MQuery = MQuery & "iscancel=1 "
@@ -72,8 +71,8 @@ Partial Public Class POUpdtVPAY
                     Call RemoveGLLink(brancode.Text, vochtype.Text, vochno.Text)
                     MsgBox("Document Deletion/Cancelled Seccessfully!")
                     vochno.Text = ""
-                    AddMode = VariantType.Empty
-                    CurRec = VariantType.Empty
+                    AddMode = 0
+                    CurRec = 0
                     InitReco()
                 End If
             End If

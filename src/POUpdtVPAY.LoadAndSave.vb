@@ -14,8 +14,8 @@ Partial Public Class POUpdtVPAY
     ''' screen. The screen is left browsing.
     ''' </summary>
     Private Sub InitReco()
-        AddMode = VariantType.Empty
-        misErrors = VariantType.Empty
+        AddMode = 0
+        misErrors = 0
         MQuery = "select count(*) from glmast" & sYearTag & " where brancode=@p0 and vochtype=@p1 and vochno=@p2"
         If getitem(dsnCompType, dsnCompStr, MQuery, Val(brancode.Text), vochtype.Text, vochno.Text) = "0" Then
             MQuery = "select max(vochno) from glmast" & sYearTag & " where brancode=@p0 and vochtype=@p1"
@@ -48,7 +48,7 @@ Partial Public Class POUpdtVPAY
     Private Sub cmdNew_Click(sender As Object, e As EventArgs) Handles cmdNew.Click
         TabControl1.SelectedTab = TabPage1
         AddMode = 1
-        misErrors = VariantType.Empty
+        misErrors = 0
         ' The number stays blank until the voucher is saved.
         vochno.Text = ""
         vochdate.Value = Today

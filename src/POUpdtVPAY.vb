@@ -126,13 +126,13 @@ Partial Public Class POUpdtVPAY
     ''' The fields below hold state that the event handlers share. Each open instance of the form
     ''' has its own copy, so two open screens do not see each other's values.
     ''' </summary>
-    Dim ActiInit As VariantType
-    Dim CurRec As VariantType
-    Dim AddMode As VariantType
-    Dim misErrors As VariantType
+    Dim ActiInit As Integer
+    Dim CurRec As Integer
+    Dim AddMode As Integer
+    Dim misErrors As Integer
     Dim MQuery As String
-    Dim MaxCode As VariantType
-    Dim CurrCode As VariantType
+    Dim MaxCode As Integer
+    Dim CurrCode As Integer
     Dim mtranno As Integer
     ''' <summary>
     ''' This stays Nothing until something assigns a table to it, so any read before that point must
