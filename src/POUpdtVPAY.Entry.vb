@@ -219,21 +219,21 @@ Partial Public Class POUpdtVPAY
         ' DoEvents lets the grid repaint while rows are being rewritten.
         Application.DoEvents()
         For I = 0 To DataGridView1.Rows.Count - 1
-            Dim InoWhtaxPct As Double = 0
+            Dim WhtaxPct As Double = 0
             Dim ActGross As Double = 0
             Dim TaxAmnt As Double = 0
 
             ' The row tax is reset before the rate is read, so a zero rate always ends with zero
             ' tax on that row.
             DataGridView1.Rows(I).Cells("whtaxamnt").Value = 0
-            InoWhtaxPct = Val(DataGridView1.Rows(I).Cells("whtaxpct").Value)
+            WhtaxPct = Val(DataGridView1.Rows(I).Cells("whtaxpct").Value)
             TaxAmnt = Val(DataGridView1.Rows(I).Cells("whtaxamnt").Value)
-            If InoWhtaxPct <> 0 Then
+            If WhtaxPct <> 0 Then
                 ' Tax is taken on the value after discount, as in CellEndEdit, and rounded to
                 ' whole units with Math.Round's default to-even rule. Example: 10,000 with no
                 ' discount at 4.5% gives 450, so valueafterwhtax is 9,550; an exact 12.5 would
                 ' round to 12.
-                TaxAmnt = Math.Round(Val(DataGridView1.Rows(I).Cells("valueafterdisc").Value) * Calc_Divide(InoWhtaxPct, 100), 0)
+                TaxAmnt = Math.Round(Val(DataGridView1.Rows(I).Cells("valueafterdisc").Value) * Calc_Divide(WhtaxPct, 100), 0)
                 DataGridView1.Rows(I).Cells("whtaxamnt").Value = TaxAmnt
             End If
             DataGridView1.Rows(I).Cells("valueafterwhtax").Value = Val(DataGridView1.Rows(I).Cells("valueafterdisc").Value) - Val(DataGridView1.Rows(I).Cells("whtaxamnt").Value)

@@ -24,7 +24,7 @@ Partial Public Class POUpdtVPAY
         mtranno = 0
         For i As Integer = 0 To dt.Rows.Count - 1
             ' Lines without an account are skipped and not counted in mtranno.
-            If IsDBNull(dt.Rows(i).Item("acctcode")) = True Then GoTo Sikip
+            If IsDBNull(dt.Rows(i).Item("acctcode")) = True Then GoTo Skip
             mtranno += 1
             ' The order here must match the grid columns that SetupGridView creates. acctcode is
             ' read from the query but is not placed in the grid.
@@ -43,7 +43,7 @@ Partial Public Class POUpdtVPAY
             With DataGridView1
                 .Rows.Add(row)
             End With
-Sikip:
+Skip:
         Next
     End Sub
     Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
@@ -56,8 +56,6 @@ Sikip:
         e.Cancel = True
     End Sub
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-        Dim mcurrentrate As Double = 0.0
-        Dim mdiscpct As Double = 0.0
         Dim mdiscamnt As Double = 0.0
         Dim mwhtaxpct As Double = 0.0
         Dim mwhtaxamnt As Double = 0.0
@@ -73,7 +71,6 @@ Sikip:
         If e.RowIndex < 0 Then GoTo EndProcessData
 
         With DataGridView1
-            mcurrentrate = Val(DataGridView1.Rows(e.RowIndex).Cells("invamnt").Value)
             mdiscamnt = Val(DataGridView1.Rows(e.RowIndex).Cells("discamnt").Value)
             mwhtaxpct = Val(DataGridView1.Rows(e.RowIndex).Cells("whtaxpct").Value)
             mwhtaxamnt = Val(DataGridView1.Rows(e.RowIndex).Cells("whtaxamnt").Value)
@@ -139,7 +136,7 @@ EndProcessData:
         ' is never true.
         MQuery &= "and b.acctcode<>a.corrcode "
         MQuery &= "order by b.tranno "
-        Dim dt As New DataTable("RptTable")
+        Dim dt As DataTable
         dt = DBFunctions.getdata(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, MQuery)
         If dt.Rows.Count <= 0 Then
             Me.Cursor = Cursors.Default
@@ -148,17 +145,13 @@ EndProcessData:
         End If
         Me.Cursor = Cursors.Default
 
-        Dim filenam As String = ""
-        ' ConvertToHtml returns the HTML text itself, not a file path, which is why it goes
-        ' straight into DocumentText.
-        fileNam = ConvertToHtml()
         Me.Cursor = Cursors.Default
         Dim showDataForm As New ShowHTMLRpt
         With showDataForm
             .brancode.Text = brancode.Text
             .doctype.Text = vochtype.Text
             .docno.Text = vochno.Text
-            .WebBrowser1.DocumentText = fileNam
+            .WebBrowser1.DocumentText = ConvertToHtml()
             .ShowDialog()
         End With
 
@@ -210,7 +203,7 @@ EndProcessData:
         dt = DBFunctions.getdata(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, MQuery)
         mtranno = 0
         For i As Integer = 0 To dt.Rows.Count - 1
-            If IsDBNull(dt.Rows(i).Item("Invno")) = True Then GoTo Sikip
+            If IsDBNull(dt.Rows(i).Item("Invno")) = True Then GoTo Skip
             Dim minvamnt As Double = IIf(IsDBNull(dt.Rows(i).Item("invamnt")) = True, 0, dt.Rows(i).Item("invamnt"))
             ' The credit total is flipped to a positive amount due. For example, an invoice credit
             ' of 10000 with an earlier debit of 4000 sums to -6000 and is listed as 6000.
@@ -233,7 +226,7 @@ EndProcessData:
             With DataGridView1
                 .Rows.Add(row)
             End With
-Sikip:
+Skip:
         Next
         RefrTotal()
     End Sub
@@ -275,7 +268,6 @@ Sikip:
                 mtaxregno = Trim(dt.Rows(0).Item("taxregno"))
             End If
         End If
-        Dim filenam As String = ""
         Dim strHTML As New StringBuilder
         strHTML.Append("<html xmlns='http://www.w3.org/1999/xhtml'>")
         strHTML.Append("<head>")
@@ -412,7 +404,6 @@ Sikip:
         strHTML.Append("</body>")
         strHTML.Append("</html>")
 
-        filenam = strHTML.ToString()
-        Return filenam
+        Return strHTML.ToString()
     End Function
 End Class
