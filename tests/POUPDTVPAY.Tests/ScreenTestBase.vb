@@ -54,7 +54,7 @@ Public MustInherit Class ScreenTestBase
                                       For Each dlg As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal).ToList()
                                           seen(dlg) = If(seen.ContainsKey(dlg), seen(dlg), 0) + 1
                                           If seen(dlg) < 6 Then Continue For
-                                          Unanswered.Add(dlg.Text & " " & CStr(dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(dlg)))
+                                          Unanswered.Add(dlg.Text & " " & MessageText(dlg))
                                           dlg.Close()
                                       Next
                                   End Sub
@@ -76,8 +76,7 @@ Public MustInherit Class ScreenTestBase
                                Dim dlg As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o.Modal AndAlso o IsNot last)
                                If dlg Is Nothing Then Exit Sub
                                last = dlg
-                               Dim field As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                               Messages.Add(If(field Is Nothing, dlg.Text, field.GetValue(dlg)))
+                               Messages.Add(If(MessageText(dlg), dlg.Text))
                                Dim act As Action(Of Form) = queue.Dequeue()
                                If queue.Count = 0 Then t.Stop()
                                act(dlg)
@@ -85,6 +84,11 @@ Public MustInherit Class ScreenTestBase
         timers.Add(t)
         t.Start()
     End Sub
+
+    ''' <summary>A message box's text, which Mono keeps in msgbox_text; Nothing for other dialogs.</summary>
+    Private Shared Function MessageText(ByVal dlg As Form) As String
+        Return CStr(dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(dlg))
+    End Function
 
     ''' <summary>Presses the dialog's button of that caption.</summary>
     Protected Shared Function Press(ByVal caption As String) As Action(Of Form)
